@@ -30,7 +30,10 @@ Namespace Cylaza.Sysatro.CAS.Core
 
         Public Shared Function Query(ByVal sql As String, ByVal ParamArray values() As Object) As DataTable
             Using command As DbCommand = CreateCommand(sql, values), connection As DbConnection = command.Connection
+                ' The rows of a join need not keep the key and null rules of their tables.
                 Dim table As New DataTable
+                Dim tables As New DataSet With {.EnforceConstraints = False}
+                tables.Tables.Add(table)
                 table.Load(command.ExecuteReader())
                 Return table
             End Using

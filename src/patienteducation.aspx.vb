@@ -224,7 +224,7 @@ Partial Class EMR_PatientEducation
             Dim savefilename() As String = FileName.Split(".")
             Dim fileLength = savefilename.Length
             Dim savefile As String = savefilename(0) & "_" & Date.Now.ToString("ddMMyyyyhhmmss")
-            If fileLength > 1 Then savefile = savefile & "." & savefilename(1)
+            If fileLength > 1 Then savefile = savefile & "." & savefilename(fileLength - 1)
             hidfileName.Value = savefile
             FileUpload1.SaveAs(sFilePath & savefile)
             My.Computer.Network.UploadFile(sFilePath & savefile, sFtpPath & savefile, FtpUserName, FtpPassword)
@@ -486,6 +486,7 @@ Partial Class EMR_PatientEducation
             cmbShareTypes.Enabled = False
             tbAttachFile.Visible = True
             divAttachmentbutton.Visible = True
+            hidSerialNo.Value = hidSerialNoDoc.Value
             LoadData(hidSerialNoDoc.Value)
         Catch ex As Exception
             Dim objGenFile As New GenFunction
