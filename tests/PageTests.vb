@@ -142,10 +142,8 @@ Public Class PageTests
     <Fact>
     Public Sub AttachEmbeddedSourceShowsItAndAnEmptyLinkAddsNothing()
         Dim visitor As SiteClient = WithSavedDocument("Rickets")
-        visitor.Click("btAttach")
-        visitor.Click("cmbDocCategory", "cmbDocCategory", "3")
+        AttachLink(visitor, "")
         Assert.Contains("id=""txtSource""", visitor.Html)
-        visitor.Submit("btAdd", "txtSource", "", "cmbDocType", "2")
         Assert.DoesNotContain(">Embedded Source</span>", visitor.Html)
         visitor.Submit("btAdd", "txtSource", "https://example.org/rickets", "cmbDocType", "2")
         Assert.Matches("Videos</span>\s*</td><td[^>]*>\s*<span[^>]*>Embedded Source</span>\s*</td><td[^>]*>\s*<span[^>]*>https://example.org/rickets", visitor.Html)
