@@ -135,30 +135,32 @@ Partial Class EMR_PatientEducation
                     cmbSharedType.SelectedValue = TableDocumnents.Rows(0).Item("ShareType")
                 Next
             End If
-            For Each row As Object In TableDocumnents.Rows
-                Dim _IsNull1 As Boolean = IsDBNull(row("FileSlno"))
-                If _IsNull1 = False Then _IsNull1 = String.IsNullOrEmpty(row("FileSlno"))
-                If row("fileName").ToString <> "" And _IsNull1 = False Then
-                    fullFielName = row("fileName").ToString
-                    Dim FullfileNameSplit As String() = fullFielName.Split("_")
-                    fullFielName = FullfileNameSplit(0)
-                    For i As Integer = 1 To FullfileNameSplit.Length - 2
-                        fullFielName = fullFielName & "_" & FullfileNameSplit(i)
-                    Next
-                    If FullfileNameSplit.Length > 1 Then
-                        Dim fileExtnsn As String = FullfileNameSplit(FullfileNameSplit.Length - 1)
-                        FullfileNameSplit = fileExtnsn.Split(".")
+            If Not IsNothing(TableDocumnents) Then
+                For Each row As Object In TableDocumnents.Rows
+                    Dim _IsNull1 As Boolean = IsDBNull(row("FileSlno"))
+                    If _IsNull1 = False Then _IsNull1 = String.IsNullOrEmpty(row("FileSlno"))
+                    If row("fileName").ToString <> "" And _IsNull1 = False Then
+                        fullFielName = row("fileName").ToString
+                        Dim FullfileNameSplit As String() = fullFielName.Split("_")
+                        fullFielName = FullfileNameSplit(0)
+                        For i As Integer = 1 To FullfileNameSplit.Length - 2
+                            fullFielName = fullFielName & "_" & FullfileNameSplit(i)
+                        Next
                         If FullfileNameSplit.Length > 1 Then
-                            fullFielName = fullFielName & "." & FullfileNameSplit(1)
+                            Dim fileExtnsn As String = FullfileNameSplit(FullfileNameSplit.Length - 1)
+                            FullfileNameSplit = fileExtnsn.Split(".")
+                            If FullfileNameSplit.Length > 1 Then
+                                fullFielName = fullFielName & "." & FullfileNameSplit(1)
+                            End If
                         End If
-                    End If
 
-                    dtFiles.Rows.Add(row("FileType"), row("DocType"), fullFielName, row("FileSlno"), row("Docslno"), row("fileName"))
-                ElseIf row("EmbedLink").ToString <> "" And _IsNull1 = False Then
-                    fullFielName = row("EmbedLink").ToString
-                    dtFiles.Rows.Add(row("FileType"), row("DocType"), fullFielName, row("FileSlno"), row("Docslno"), row("fileName"))
-                End If
-            Next
+                        dtFiles.Rows.Add(row("FileType"), row("DocType"), fullFielName, row("FileSlno"), row("Docslno"), row("fileName"))
+                    ElseIf row("EmbedLink").ToString <> "" And _IsNull1 = False Then
+                        fullFielName = row("EmbedLink").ToString
+                        dtFiles.Rows.Add(row("FileType"), row("DocType"), fullFielName, row("FileSlno"), row("Docslno"), row("fileName"))
+                    End If
+                Next
+            End If
             grdFile.DataSource = dtFiles
             grdFile.DataBind()
 
@@ -223,12 +225,15 @@ Partial Class EMR_PatientEducation
         Try
             Dim savefilename() As String = FileName.Split(".")
             Dim fileLength = savefilename.Length
-            Dim savefile As String = savefilename(0) & "_" & Date.Now.ToString("ddMMyyyyhhmmss")
+            Dim savefile As String = savefilename(0) & "_" & Date.Now.ToString("ddMMyyyyHHmmss")
             If fileLength > 1 Then savefile = savefile & "." & savefilename(fileLength - 1)
             hidfileName.Value = savefile
             FileUpload1.SaveAs(sFilePath & savefile)
-            My.Computer.Network.UploadFile(sFilePath & savefile, sFtpPath & savefile, FtpUserName, FtpPassword)
-            System.IO.File.Delete(sFilePath & savefile)
+            Try
+                My.Computer.Network.UploadFile(sFilePath & savefile, sFtpPath & savefile, FtpUserName, FtpPassword)
+            Finally
+                System.IO.File.Delete(sFilePath & savefile)
+            End Try
             Return True
         Catch ex As Exception
             Dim objGenFile As New GenFunction
@@ -244,13 +249,14 @@ Partial Class EMR_PatientEducation
             request.Method = System.Net.WebRequestMethods.Ftp.DeleteFile
             request.Credentials = New System.Net.NetworkCredential(UserName, Password)
 
-            Dim response = DirectCast(request.GetResponse(), System.Net.FtpWebResponse)
+            Using response = DirectCast(request.GetResponse(), System.Net.FtpWebResponse)
 
-            If response.StatusCode = System.Net.FtpStatusCode.FileActionOK Then
-                Return True
-            Else
-                Return False
-            End If
+                If response.StatusCode = System.Net.FtpStatusCode.FileActionOK Then
+                    Return True
+                Else
+                    Return False
+                End If
+            End Using
 
         Catch ex As Exception
             Dim objGenFile As New GenFunction
