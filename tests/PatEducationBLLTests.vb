@@ -10,7 +10,7 @@ Public Class PatEducationBLLTests
         Dim folder As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(folder)
         AppDomain.CurrentDomain.SetData("DataDirectory", folder)
-        Dim sql As String = File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "src", "App_Data", "PatientEducation.sql"))
+        Dim sql As String = File.ReadAllText(SiteClient.RepoPath("src", "App_Data", "PatientEducation.sql"))
         Dim settings = Configuration.ConfigurationManager.ConnectionStrings("PatientEducation")
         Using connection = Common.DbProviderFactories.GetFactory(settings.ProviderName).CreateConnection()
             connection.ConnectionString = settings.ConnectionString
