@@ -119,7 +119,6 @@ Partial Class EMR_PatientEducation
             End If
             Dim objPatEducationBLL As New PatEducationBLL
             Dim dtFiles As New DataTable
-            Dim objPatEducationDto As New PatEducationDto
             dtFiles.Columns.Add("Type")
             dtFiles.Columns.Add("Attachment")
             dtFiles.Columns.Add("FileName")
@@ -129,11 +128,9 @@ Partial Class EMR_PatientEducation
             Dim fullFielName As String = ""
             Dim TableDocumnents As DataTable = objPatEducationBLL.LoadDocuments(Request("DoCode"), PatEducationDto.ShareTypes.All, "", FilesDto.FileTypes.None, SerialNo, "", 0)
             If Not IsNothing(TableDocumnents) AndAlso TableDocumnents.Rows.Count > 0 Then
-                For i As Integer = 0 To 0
-                    txtDescription.Value = TableDocumnents.Rows(0).Item("Description")
-                    txtSubject.Value = TableDocumnents.Rows(0).Item("Subject")
-                    cmbSharedType.SelectedValue = TableDocumnents.Rows(0).Item("ShareType")
-                Next
+                txtDescription.Value = TableDocumnents.Rows(0).Item("Description")
+                txtSubject.Value = TableDocumnents.Rows(0).Item("Subject")
+                cmbSharedType.SelectedValue = TableDocumnents.Rows(0).Item("ShareType")
             End If
             If Not IsNothing(TableDocumnents) Then
                 For Each row As Object In TableDocumnents.Rows
@@ -274,7 +271,6 @@ Partial Class EMR_PatientEducation
         Dim objFilesDto As New FilesDto
         Dim dr As DataRow
         Dim fileSlno As String
-        Dim Selectflag As Integer = 0
 
         Try
             dtFiles.Columns.Add("Type")
@@ -426,7 +422,6 @@ Partial Class EMR_PatientEducation
                 Dim slno As String = CType(row.FindControl("hidDocslno"), HtmlInputHidden).Value
                 Dim ctName As HtmlInputHidden = CType(row.FindControl("hidFileName"), HtmlInputHidden)
                 Dim ctDocslno As HtmlInputHidden
-                Dim Selectflag As Integer = 0
                 Dim filePath As String
                 With grdFile
                     For i As Integer = 0 To grdFile.Rows.Count - 1
