@@ -126,17 +126,17 @@ Partial Class EMR_PatientEducation
             dtFiles.Columns.Add("Docslno")
             dtFiles.Columns.Add("fullFielName")
             Dim fullFielName As String = ""
-            Dim TableDocumnents As DataTable = objPatEducationBLL.LoadDocuments(Request("DoCode"), PatEducationDto.ShareTypes.All, "", FilesDto.FileTypes.None, SerialNo, "", 0)
-            If Not IsNothing(TableDocumnents) AndAlso TableDocumnents.Rows.Count > 0 Then
-                txtDescription.Value = TableDocumnents.Rows(0).Item("Description")
-                txtSubject.Value = TableDocumnents.Rows(0).Item("Subject")
-                cmbSharedType.SelectedValue = TableDocumnents.Rows(0).Item("ShareType")
+            Dim TableDocuments As DataTable = objPatEducationBLL.LoadDocuments(Request("DoCode"), PatEducationDto.ShareTypes.All, "", FilesDto.FileTypes.None, SerialNo, "", 0)
+            If Not IsNothing(TableDocuments) AndAlso TableDocuments.Rows.Count > 0 Then
+                txtDescription.Value = TableDocuments.Rows(0).Item("Description")
+                txtSubject.Value = TableDocuments.Rows(0).Item("Subject")
+                cmbSharedType.SelectedValue = TableDocuments.Rows(0).Item("ShareType")
             End If
-            If Not IsNothing(TableDocumnents) Then
-                For Each row As Object In TableDocumnents.Rows
-                    Dim _IsNull1 As Boolean = IsDBNull(row("FileSlno"))
-                    If _IsNull1 = False Then _IsNull1 = String.IsNullOrEmpty(row("FileSlno"))
-                    If row("fileName").ToString <> "" And _IsNull1 = False Then
+            If Not IsNothing(TableDocuments) Then
+                For Each row As Object In TableDocuments.Rows
+                    Dim fileSlnoEmpty As Boolean = IsDBNull(row("FileSlno"))
+                    If fileSlnoEmpty = False Then fileSlnoEmpty = String.IsNullOrEmpty(row("FileSlno"))
+                    If row("fileName").ToString <> "" And fileSlnoEmpty = False Then
                         fullFielName = row("fileName").ToString
                         Dim FullfileNameSplit As String() = fullFielName.Split("_")
                         fullFielName = FullfileNameSplit(0)
@@ -152,7 +152,7 @@ Partial Class EMR_PatientEducation
                         End If
 
                         dtFiles.Rows.Add(row("FileType"), row("DocType"), fullFielName, row("FileSlno"), row("Docslno"), row("fileName"))
-                    ElseIf row("EmbedLink").ToString <> "" And _IsNull1 = False Then
+                    ElseIf row("EmbedLink").ToString <> "" And fileSlnoEmpty = False Then
                         fullFielName = row("EmbedLink").ToString
                         dtFiles.Rows.Add(row("FileType"), row("DocType"), fullFielName, row("FileSlno"), row("Docslno"), row("fileName"))
                     End If
