@@ -1,7 +1,7 @@
 Imports System.IO
 Imports System.Text
 
-''' <summary>The page's jobs, run through the site that ./site.sh test starts (FTP server and database included).</summary>
+''' <summary>What the page does, run through the site that ./site.sh test starts (FTP server and database included).</summary>
 Public Class PageTests
 
     Private Shared Function NewDoCode() As String
